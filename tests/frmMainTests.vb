@@ -125,6 +125,7 @@ Public Class frmMainTests
         frm.btnGo.PerformClick()
         Assert.Equal("Program error", caption)
         Assert.Empty(IO.Directory.GetFiles(dir, "*.mid"))
+        ' Where Go would put it with an empty output box: "" & "\" & "a.mid".
         Assert.False(IO.File.Exists("\a.mid"))
     End Sub
 End Class
