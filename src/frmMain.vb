@@ -111,34 +111,36 @@ Public Class frmMain
         stream = New System.IO.FileStream(strOutputFilename, System.IO.FileMode.Create)
         writer = New System.IO.BinaryWriter(stream)
 
-        ' write the MIDI header
-        writer.Write(MIDIHeader.ToCharArray)
-        ' write the MIDI track header
-        writer.Write(MTrkHeader.ToCharArray)
-        ' write the MIDI track length
-        writer.Write(intLength)
-        ' write the meta event
-        writer.Write(CByte(0))
-        ' Delta time 0, then FF 01, which is a text meta event.
-        writer.Write(CByte(255))
-        writer.Write(CByte(1))
-        ' write the MIDI text length and content
-        writer.Write(MIDIMeta.ToCharArray)
+        Try
+            ' write the MIDI header
+            writer.Write(MIDIHeader.ToCharArray)
+            ' write the MIDI track header
+            writer.Write(MTrkHeader.ToCharArray)
+            ' write the MIDI track length
+            writer.Write(intLength)
+            ' write the meta event
+            writer.Write(CByte(0))
+            ' Delta time 0, then FF 01, which is a text meta event.
+            writer.Write(CByte(255))
+            writer.Write(CByte(1))
+            ' write the MIDI text length and content
+            writer.Write(MIDIMeta.ToCharArray)
 
-        ' The input bytes are copied as-is into the track, between the text event and the
-        ' terminator.
-        bytResult = My.Computer.FileSystem.ReadAllBytes(strInputFilename)
-        writer.Write(bytResult)
+            ' The input bytes are copied as-is into the track, between the text event and the
+            ' terminator.
+            bytResult = My.Computer.FileSystem.ReadAllBytes(strInputFilename)
+            writer.Write(bytResult)
 
-        ' we need to write in the MIDI track terminator
-        writer.Write(CByte(0))
-        ' End-of-track meta event (FF 2F 00), which must come last in the track.
-        writer.Write(CByte(255))
-        writer.Write(CByte(47))
-        writer.Write(CByte(0))
-
-        stream.Close()
-        writer.Close()
+            ' we need to write in the MIDI track terminator
+            writer.Write(CByte(0))
+            ' End-of-track meta event (FF 2F 00), which must come last in the track.
+            writer.Write(CByte(255))
+            writer.Write(CByte(47))
+            writer.Write(CByte(0))
+        Finally
+            stream.Close()
+            writer.Close()
+        End Try
     End Sub
 
 End Class
